@@ -28,18 +28,18 @@ Public Class MailWindow
         Dim client As New SmtpClient
         Dim assembMailname As Reflection.AssemblyName = System.Reflection.Assembly.GetExecutingAssembly().GetName()
         Dim message As New MailMessage
-        With message
-            ' The typed address is both sender and recipient, so the user keeps a copy while
-            ' support gets the blind copy.
-            .From = New MailAddress(txtMailAddress.Text)
-            .To.Add(txtMailAddress.Text)
-            .Bcc.Add("support@firma.example")
-            ' Subject is the assembly name plus its four-part version, so support can tell which
-            ' build failed.
-            .Subject = assembMailname.Name & " " & assembMailname.Version.ToString
-            .Body = txtMailBody.Text
-        End With
         Try
+            With message
+                ' The typed address is both sender and recipient, so the user keeps a copy while
+                ' support gets the blind copy.
+                .From = New MailAddress(txtMailAddress.Text)
+                .To.Add(txtMailAddress.Text)
+                .Bcc.Add("support@firma.example")
+                ' Subject is the assembly name plus its four-part version, so support can tell which
+                ' build failed.
+                .Subject = assembMailname.Name & " " & assembMailname.Version.ToString
+                .Body = txtMailBody.Text
+            End With
             With client
                 .Host = "mail.firma.example"
                 .Send(message)
@@ -47,6 +47,8 @@ Public Class MailWindow
         Catch ex As Exception
             MessageBox.Show("Das Mail konnte nicht gesendet werden.", "FEHLER", System.Windows.MessageBoxButton.OK, MessageBoxImage.Error)
         Finally
+            message.Dispose()
+            client.Dispose()
             Me.Close()
         End Try
     End Sub
