@@ -26,7 +26,7 @@ Public Class MailWindow
     ''' </summary>
     Private Sub btnSend_Click(sender As System.Object, e As System.Windows.RoutedEventArgs) Handles btnSend.Click
         Dim client As New SmtpClient
-        Dim assembMailname As Reflection.AssemblyName = System.Reflection.Assembly.GetExecutingAssembly().GetName()
+        Dim assemblyName As Reflection.AssemblyName = System.Reflection.Assembly.GetExecutingAssembly().GetName()
         Dim message As New MailMessage
         Try
             With message
@@ -37,7 +37,7 @@ Public Class MailWindow
                 .Bcc.Add("support@firma.example")
                 ' Subject is the assembly name plus its four-part version, so support can tell which
                 ' build failed.
-                .Subject = assembMailname.Name & " " & assembMailname.Version.ToString
+                .Subject = assemblyName.Name & " " & assemblyName.Version.ToString
                 .Body = txtMailBody.Text
             End With
             With client
@@ -45,7 +45,7 @@ Public Class MailWindow
                 .Send(message)
             End With
         Catch ex As Exception
-            MessageBox.Show("Das Mail konnte nicht gesendet werden.", "FEHLER", System.Windows.MessageBoxButton.OK, MessageBoxImage.Error)
+            MessageBox.Show("Das Mail konnte nicht gesendet werden.", "FEHLER", MessageBoxButton.OK, MessageBoxImage.Error)
         Finally
             message.Dispose()
             client.Dispose()
